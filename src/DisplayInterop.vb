@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class DisplayInterop
     ''' byte size before each call.
     ''' </summary>
     Public Declare Function EnumDisplayDevicesA Lib "user32.dll" (
-    ByVal lpDevice As String, ByVal iDevNum As Integer,
+    <MarshalAs(UnmanagedType.LPStr)> ByVal lpDevice As String, ByVal iDevNum As Integer,
     ByRef lpDisplayDevice As DisplayDevice,
     ByVal dwFlags As Integer) As NativeBoolResult
 
@@ -160,6 +160,36 @@ Partial Friend NotInheritable Class DisplayInterop
         DISPLAY_DEVICE_MIRRORING_DRIVER = 8
         DISPLAY_DEVICE_VGA_COMPATIBLE = 16
         DISPLAY_DEVICE_MODESPRUNED = 134217728
+    End Enum
+
+    ''' <summary>
+    ''' ChangeDisplaySettingsExA's dwflags (Win32 CDS_ values).
+    ''' </summary>
+    Public Enum DisplaySettingsFlags As Integer
+        CDS_UPDATEREGISTRY = 1
+        CDS_TEST = 2
+        CDS_FULLSCREEN = 4
+        CDS_SET_PRIMARY = 16
+        CDS_NORESET = 268435456
+    End Enum
+
+    ''' <summary>
+    ''' A Win32 BOOL: 0 is false, any other value true.
+    ''' </summary>
+    Public Enum NativeBoolResult As Integer
+        [False] = 0
+        [True] = 1
+    End Enum
+
+    ''' <summary>
+    ''' DEVMODE's dmFields (Win32 DM_ values): which members of the structure hold values.
+    ''' </summary>
+    Public Enum DeviceModeFields As Integer
+        DM_POSITION = 32
+        DM_BITSPERPEL = 262144
+        DM_PELSWIDTH = 524288
+        DM_PELSHEIGHT = 1048576
+        DM_DISPLAYFREQUENCY = 4194304
     End Enum
 
     Public Structure DevicePosition

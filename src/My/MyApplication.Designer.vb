@@ -12,12 +12,11 @@ Namespace My
             Me.EnableVisualStyles = true
             Me.SaveMySettingsOnExit = true
             Me.ShutDownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
-            Me.HighDpiMode = System.Windows.Forms.HighDpiMode.DpiUnaware
         End Sub
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.ScreenLayoutForm
+            Me.MainForm = Global.Check_screen_Layout.ScreenLayoutForm
         End Sub
     End Class
 End Namespace
