@@ -50,6 +50,49 @@ Partial Friend NotInheritable Class DisplayDeviceEnumerator
         Me.UpdateDevices(s_deviceList.ToArray())
     End Sub
 
+    ''' <summary>
+    ''' Replaces ScreenRecord.All with one record per attached device and has the layout repainted.
+    ''' </summary>
+    Private Sub UpdateDevices(ByVal devices As DisplayDevice())
+        _deviceArray = devices
+        ScreenRecord.All.Clear()
+        For Each device As DisplayDevice In devices
+            If device.Attached Then
+                Dim record As New ScreenRecord(device.Position.X, device.Position.Y, device.ScreenSize.Width,
+                                               device.ScreenSize.Height, device.DeviceName, device.Primary, device.MonitorName)
+            End If
+        Next
+        My.Forms.ScreenLayoutForm.PictureBox1.Invalidate()
+    End Sub
+
+    Private Sub OnDeviceChanged(ByVal sender As Object, ByVal e As EventArgs)
+        UpdateDevices(_deviceArray)
+    End Sub
+
+    Private Sub OnDeviceRefreshed(ByVal sender As Object, ByVal e As EventArgs)
+        UpdateDevices(_deviceArray)
+    End Sub
+
+    Private Sub OnDeviceReset(ByVal sender As Object, ByVal e As EventArgs)
+        UpdateDevices(_deviceArray)
+    End Sub
+
+    Private Sub OnDeviceChecked(ByVal sender As Object, ByVal e As EventArgs)
+        UpdateDevices(_deviceArray)
+    End Sub
+
+    Private Sub OnDeviceTick(ByVal sender As Object, ByVal e As EventArgs)
+        UpdateDevices(_deviceArray)
+    End Sub
+
+    Private Sub OnDeviceCompleted(ByVal sender As Object, ByVal e As EventArgs)
+        UpdateDevices(_deviceArray)
+    End Sub
+
+    Private Sub OnDeviceStateChanged(ByVal sender As Object, ByVal e As EventArgs)
+        UpdateDevices(_deviceArray)
+    End Sub
+
     Partial Friend NotInheritable Class DisplayDevice
         Inherits Check_screen_Layout.ContractBase(Of DisplayDevice)
 
@@ -104,6 +147,49 @@ Partial Friend NotInheritable Class DisplayDeviceEnumerator
             SetFlags(adapter.StateFlags)
             UpdateModes()
         End Sub
+
+        ''' <summary>
+        ''' Sets Flags, and Attached and Primary from their bits.
+        ''' </summary>
+        Public Sub SetFlags(ByVal stateFlags As DisplayInterop.DisplayDeviceFlags)
+            Flags = stateFlags
+            Attached = (stateFlags And DisplayInterop.DisplayDeviceFlags.DISPLAY_DEVICE_ATTACHED_TO_DESKTOP) <> 0
+            Primary = (stateFlags And DisplayInterop.DisplayDeviceFlags.DISPLAY_DEVICE_PRIMARY_DEVICE) <> 0
+        End Sub
+
+        ''' <summary>
+        ''' Reads the device's modes, sorted by ModeComparer, then its current mode and position.
+        ''' </summary>
+        Public Sub UpdateModes()
+            Dim settings As New DisplayInterop.DeviceMode()
+            settings.Size = CUShort(Marshal.SizeOf(settings))
+            Dim found As New List(Of DisplayInterop.DeviceMode)()
+            Dim modeNumber As Integer = 0
+            While DisplayInterop.EnumDisplaySettings(DeviceName, modeNumber, settings) <> 0
+                found.Add(settings)
+                modeNumber += 1
+            End While
+            found.Sort(New ModeComparer())
+            _modes = found.ConvertAll(Function(m) New Check_screen_Layout.Mode(m)).ToArray()
+            Dim current As New DisplayInterop.DeviceMode()
+            current.Size = settings.Size
+            DisplayInterop.EnumDisplaySettings(DeviceName, -1, current)
+            ScreenSize = New Size(CInt(current.PelsWidth), CInt(current.PelsHeight))
+            BitsPerPixel = CInt(current.BitsPerPel)
+            Frequency = CInt(current.DisplayFrequency)
+            Position = New Point(current.Position.X, current.Position.Y)
+        End Sub
+
+        ''' <summary>
+        ''' The device's log line; the current mode is written as DeviceMode.ToString writes one.
+        ''' </summary>
+        Public Function GetDescription() As String
+            Dim current As New DisplayInterop.DeviceMode With {
+                .PelsWidth = CUInt(ScreenSize.Width), .PelsHeight = CUInt(ScreenSize.Height),
+                .BitsPerPel = CUInt(BitsPerPixel), .DisplayFrequency = CUInt(Frequency)}
+            Return String.Format("{0} | {1} | {2} | {3} at {4},{5} | {6} | {7} modes", DeviceName, AdapterName, MonitorName,
+                                 current, Position.X, Position.Y, If(Primary, "primary", "secondary"), _modes.Length)
+        End Function
 
         Public Delegate Sub DisplayEventHandler(ByVal sender As Object, ByVal e As EventArgs)
         Public Delegate Sub DisplayRefreshHandler(ByVal sender As Object, ByVal e As EventArgs)

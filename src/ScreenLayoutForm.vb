@@ -18,4 +18,12 @@ Partial Public NotInheritable Class ScreenLayoutForm
         Me.Invalidate(True)
     End Sub
 
+    Private Sub ScreenLayoutForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Dim enumerator As New DisplayDeviceEnumerator()
+    End Sub
+
+    Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles PictureBox1.Paint
+        DrawingResources.DrawLayout(e.Graphics, PictureBox1.ClientSize)
+    End Sub
+
 End Class

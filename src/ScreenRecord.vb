@@ -18,8 +18,8 @@ Partial Friend NotInheritable Class ScreenRecord
         _deviceName = deviceName
         IsPrimary = primary
         Description = text
-        ' Each record adds itself to the shared All list; this class never clears it, so records
-        ' build up across enumerations.
+        ' Each record adds itself to the shared All list; this class never clears it:
+        ' DisplayDeviceEnumerator.UpdateDevices does before each enumeration adds its records.
         All.Add(Me)
     End Sub
 
@@ -39,4 +39,9 @@ Partial Friend NotInheritable Class ScreenRecord
         ' My.Forms creates the default ScreenLayoutForm instance if it doesn't exist yet.
         My.Forms.ScreenLayoutForm.LogBox.WriteLine("" & Describe())
     End Sub
+
+    Friend Function Describe() As String
+        Return String.Format("{0} {1}: {2}x{3} at {4},{5}, {6}", _deviceName, Description, Width, Height, X, Y,
+                             If(IsPrimary, "primary", "secondary"))
+    End Function
 End Class
