@@ -10,6 +10,8 @@ Partial Public NotInheritable Class ScreenLayoutForm
 
     Public Sub New()
         InitializeComponent()
+        _refreshTimer = New System.Timers.Timer(_timerInterval) With {.SynchronizingObject = Me}
+        AddHandler _refreshTimer.Elapsed, AddressOf Button1_Click
     End Sub
 
     Protected Overrides Sub OnResize(ByVal e As EventArgs)
@@ -23,7 +25,30 @@ Partial Public NotInheritable Class ScreenLayoutForm
     End Sub
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles PictureBox1.Paint
-        DrawingResources.DrawLayout(e.Graphics, PictureBox1.ClientSize)
+        DrawingResources.DrawLayout(e.Graphics, PictureBox1.ClientSize, _selectedScreen)
+    End Sub
+
+    ''' <summary>
+    ''' Enumerates the displays again; also the context menu's Refresh and each tick of _refreshTimer.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click, ToolStripMenuItem1.Click
+        Dim enumerator As New DisplayDeviceEnumerator()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
+        If ScreenRecord.All.Count = 0 Then Return
+        _screenIndex = (_screenIndex + 1) Mod ScreenRecord.All.Count
+        _selectedScreen = ScreenRecord.All(_screenIndex)
+        Label1.Text = _selectedScreen.Describe()
+        PictureBox1.Invalidate()
+    End Sub
+
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox1.CheckedChanged
+        _refreshTimer.Enabled = CheckBox1.Checked
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click, ToolStripMenuItem3.Click
+        Me.Close()
     End Sub
 
 End Class

@@ -17,9 +17,9 @@ Friend NotInheritable Class DrawingResources
 
     ''' <summary>
     ''' Draws ScreenRecord.All scaled into an area of the given size, keeping the desktop's proportions,
-    ''' inside _margin; each screen shows its number and its description.
+    ''' inside _margin; each screen shows its number and its description, the selected one highlighted.
     ''' </summary>
-    Friend Shared Sub DrawLayout(ByVal g As Graphics, ByVal area As Size)
+    Friend Shared Sub DrawLayout(ByVal g As Graphics, ByVal area As Size, ByVal selected As ScreenRecord)
         _counter = 0
         If ScreenRecord.All.Count = 0 Then Return
         Dim left As Integer = ScreenRecord.All.Min(Function(r) r.X)
@@ -31,7 +31,7 @@ Friend NotInheritable Class DrawingResources
             _counter += 1
             Dim box As New RectangleF(_margin + (record.X - left) * scale, _margin + (record.Y - top) * scale,
                                       record.Width * scale, record.Height * scale)
-            g.FillRectangle(_fillBrush, box)
+            g.FillRectangle(If(record Is selected, _highlightBrush, _fillBrush), box)
             g.DrawRectangle(_borderPen, box.X, box.Y, box.Width, box.Height)
             g.DrawString(_counter.ToString(), _titleFont, Brushes.White, box.X + 6, box.Y + 6)
             g.DrawString(record.Describe(), _textFont, Brushes.White,

@@ -89,7 +89,7 @@ Public Class ScreenLayoutTests
         Using picture As New Bitmap(420, 120)
             Using g As Graphics = Graphics.FromImage(picture)
                 g.Clear(Color.White)
-                DrawingResources.DrawLayout(g, picture.Size)
+                DrawingResources.DrawLayout(g, picture.Size, Nothing)
             End Using
             ' Scale 100 / 1080: the first screen spans x 10..188, y 10..110; the second x 188..366, y 10..60.
             Assert.Equal(Color.Blue.ToArgb(), picture.GetPixel(170, 100).ToArgb())
