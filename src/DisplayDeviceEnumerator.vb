@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports System.Xml.Serialization
 
-Partial Friend NotInheritable Class DisplayDeviceEnumerator
+Partial Public NotInheritable Class DisplayDeviceEnumerator
     Private _deviceArray As DisplayDevice()
     Private _index As Integer = 0
     Private _interval As Integer = 16
@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class DisplayDeviceEnumerator
         UpdateDevices(_deviceArray)
     End Sub
 
-    Partial Friend NotInheritable Class DisplayDevice
+    Partial Public NotInheritable Class DisplayDevice
         Inherits Check_screen_Layout.ContractBase(Of DisplayDevice)
 
         ''' <summary>
@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class DisplayDeviceEnumerator
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal adapter As DisplayInterop.DisplayDevice, ByVal monitor As DisplayInterop.DisplayDevice)
+        Friend Sub New(ByVal adapter As DisplayInterop.DisplayDevice, ByVal monitor As DisplayInterop.DisplayDevice)
             DeviceName = adapter.DeviceName
             AdapterName = adapter.DeviceString
             MonitorName = CStr(IIf(monitor.DeviceString = String.Empty, "", monitor.DeviceString))
@@ -151,7 +151,7 @@ Partial Friend NotInheritable Class DisplayDeviceEnumerator
         ''' <summary>
         ''' Sets Flags, and Attached and Primary from their bits.
         ''' </summary>
-        Public Sub SetFlags(ByVal stateFlags As DisplayInterop.DisplayDeviceFlags)
+        Friend Sub SetFlags(ByVal stateFlags As DisplayInterop.DisplayDeviceFlags)
             Flags = stateFlags
             Attached = (stateFlags And DisplayInterop.DisplayDeviceFlags.DISPLAY_DEVICE_ATTACHED_TO_DESKTOP) <> 0
             Primary = (stateFlags And DisplayInterop.DisplayDeviceFlags.DISPLAY_DEVICE_PRIMARY_DEVICE) <> 0

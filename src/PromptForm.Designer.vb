@@ -60,7 +60,7 @@ Partial Class PromptForm
         '
         Me.TextBox.Location = New System.Drawing.Point(66, 34)
         Me.TextBox.Name = "TextBox"
-        Me.TextBox.Size = New System.Drawing.Size(330, 20)
+        Me.TextBox.Size = New System.Drawing.Size(280, 20)
         Me.TextBox.TabIndex = 3
         '
         'NumericUpDown1
@@ -77,6 +77,7 @@ Partial Class PromptForm
         Me.ButtonPanel.Controls.Add(Me.Button_Cancel)
         Me.ButtonPanel.Controls.Add(Me.Button_Yes)
         Me.ButtonPanel.Controls.Add(Me.Button_No)
+        Me.ButtonPanel.BackColor = System.Drawing.SystemColors.Control
         Me.ButtonPanel.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ButtonPanel.Location = New System.Drawing.Point(0, 66)
         Me.ButtonPanel.Name = "ButtonPanel"

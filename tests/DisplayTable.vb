@@ -12,3 +12,13 @@ Friend Module DisplayTable
         Environment.SetEnvironmentVariable("DISPLAY_TABLE", path)
     End Sub
 End Module
+
+Friend Module DeviceModes
+    ''' <summary>
+    ''' The private _modes field of a device, which nothing outside the class reads.
+    ''' </summary>
+    Friend Function ModesOf(ByVal device As Check_screen_Layout.DisplayDeviceEnumerator.DisplayDevice) As Check_screen_Layout.Mode()
+        Return CType(device.GetType().GetField("_modes", Reflection.BindingFlags.NonPublic Or
+                     Reflection.BindingFlags.Instance).GetValue(device), Check_screen_Layout.Mode())
+    End Function
+End Module

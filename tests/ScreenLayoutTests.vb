@@ -62,10 +62,8 @@ Public Class ScreenLayoutTests
         Assert.Equal(New Point(-1280, 200), device.Position)
         Assert.Equal({32, 75}, {device.BitsPerPixel, device.Frequency})
         Assert.True(device.Attached AndAlso device.Primary)
-        Dim modes = CType(GetType(DisplayDeviceEnumerator.DisplayDevice).GetField("_modes",
-            Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(device), Mode())
         Assert.Equal({"1920x1080x32@60", "1920x1080x16@60", "1280x1024x32@75", "1280x1024x32@60"},
-                     modes.Select(Function(m) $"{m.GetSize().Width}x{m.GetSize().Height}x{m.GetBitsPerPixel()}@{m.GetFrequency()}"))
+                     ModesOf(device).Select(Function(m) $"{m.GetSize().Width}x{m.GetSize().Height}x{m.GetBitsPerPixel()}@{m.GetFrequency()}"))
     End Sub
 
     <Fact>
