@@ -21,9 +21,8 @@ Partial Public NotInheritable Class DisplayDeviceEnumerator
         Dim index As Integer = 0
         ' Enumeration ends when the call returns 0 for the next adapter index.
         While DisplayInterop.EnumDisplayDevicesA(Nothing, index, adapter, 0) <> 0
-            ' The whole StateFlags value is compared, so an adapter is skipped only when its flags
-            ' equal the mirroring value exactly.
-            If adapter.StateFlags <> DisplayInterop.DisplayDeviceFlags.DISPLAY_DEVICE_MIRRORING_DRIVER Then
+            ' An adapter whose flags include the mirroring bit is skipped, whatever other bits are set.
+            If (adapter.StateFlags And DisplayInterop.DisplayDeviceFlags.DISPLAY_DEVICE_MIRRORING_DRIVER) = 0 Then
                 Dim monitor As DisplayInterop.DisplayDevice
                 monitor = New DisplayInterop.DisplayDevice()
                 monitor.Size = Marshal.SizeOf(monitor)

@@ -37,7 +37,8 @@ Public Class ScreenLayoutTests
     Public Sub EnumerationLogsTheDevicesAndReplacesTheScreenRecords()
         DisplayTable.Use(Adapter1, Adapter2,
                          "\\.\DISPLAY3|Adapter C||0|0|0|-|1024x768x32@60",
-                         "\\.\DISPLAYV1|Mirror Driver||8|0|0|-|")
+                         "\\.\DISPLAYV1|Mirror Driver||8|0|0|-|",
+                         "\\.\DISPLAYV2|Attached Mirror Driver||9|0|0|-|")
         Dim log As StyledRichTextBox = MyProject.Forms.ScreenLayoutForm.LogBox
         Dim before As Integer = log.TextLength
         Dim enumerator As New DisplayDeviceEnumerator()
