@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class DisplayInterop
 
     ' for messages
     Public Declare Sub OutputDebugStringA Lib "kernel32.dll" (
-                         <MarshalAs(UnmanagedType.AnsiBStr)> ByRef lpOutputString As String)
+                         <MarshalAs(UnmanagedType.LPStr)> ByVal lpOutputString As String)
 
     Public Declare Unicode Function ExtractShellIcon Lib "shell32.dll" _
     Alias "#62" (ByVal hInst As IntPtr, ByVal pszIconFile As String,

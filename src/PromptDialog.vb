@@ -52,6 +52,7 @@ Public NotInheritable Class PromptDialog
         DialogOutcome = myCstMsgBox.ShowDialog
         ' Decimal.ToString uses the current culture, so 9.1 may come back as "9,1".
         ResultText = myCstMsgBox.NumericUpDown1.Value.ToString
+        myCstMsgBox.Dispose()
         myCstMsgBox = Nothing
     End Sub
 
@@ -126,6 +127,7 @@ Public NotInheritable Class PromptDialog
         DialogOutcome = myCstMsgbox.ShowDialog
         ' The text box contents are returned even when the text box was hidden.
         ResultText = myCstMsgbox.TextBox.Text
+        myCstMsgbox.Dispose()
         myCstMsgbox = Nothing
     End Sub
 End Class

@@ -1,7 +1,7 @@
 Partial Public NotInheritable Class ScreenLayoutForm
 
     Private _screenIndex As Integer = 0
-    Private _targetControl As Control = PictureBox1
+    Private _targetControl As Control
     Private _refreshTimer As System.Timers.Timer
     Private ReadOnly _timerInterval As Integer = 1000
     Private _countdownTimer As System.Timers.Timer
@@ -10,6 +10,8 @@ Partial Public NotInheritable Class ScreenLayoutForm
 
     Public Sub New()
         InitializeComponent()
+        ' Set here, not in the field's initializer, which runs before InitializeComponent creates PictureBox1.
+        _targetControl = PictureBox1
         _refreshTimer = New System.Timers.Timer(_timerInterval) With {.SynchronizingObject = Me}
         AddHandler _refreshTimer.Elapsed, AddressOf Button1_Click
     End Sub
