@@ -50,10 +50,9 @@ Partial Friend NotInheritable Class DisplayInterop
 
 #End Region
 
-    Public Shared Sub DebugLog(this As String)
+    Public Shared Sub DebugLog(message As String)
         ' The added line break keeps each message on its own line in the debug output.
-        Dim Tekst = this & vbCrLf
-        OutputDebugStringA(Tekst)
+        OutputDebugStringA(message & vbCrLf)
     End Sub
 
     ''' <summary>
