@@ -20,7 +20,7 @@ Partial Public NotInheritable Class DisplayDeviceEnumerator
         adapter.Size = Marshal.SizeOf(adapter)
         Dim index As Integer = 0
         ' Enumeration ends when the call returns 0 for the next adapter index.
-        While DisplayInterop.EnumDisplayDevicesA(Nothing, index, adapter, 0) <> 0
+        While DisplayInterop.EnumDisplayDevicesA(Nothing, index, adapter, 0) <> DisplayInterop.NativeBoolResult.False
             ' An adapter whose flags include the mirroring bit is skipped, whatever other bits are set.
             If (adapter.StateFlags And DisplayInterop.DisplayDeviceFlags.DISPLAY_DEVICE_MIRRORING_DRIVER) = 0 Then
                 Dim monitor As DisplayInterop.DisplayDevice
@@ -142,7 +142,7 @@ Partial Public NotInheritable Class DisplayDeviceEnumerator
         Friend Sub New(ByVal adapter As DisplayInterop.DisplayDevice, ByVal monitor As DisplayInterop.DisplayDevice)
             DeviceName = adapter.DeviceName
             AdapterName = adapter.DeviceString
-            MonitorName = CStr(IIf(monitor.DeviceString = String.Empty, "", monitor.DeviceString))
+            MonitorName = If(monitor.DeviceString = String.Empty, "", monitor.DeviceString)
             SetFlags(adapter.StateFlags)
             UpdateModes()
         End Sub
